@@ -28,7 +28,7 @@ Public Class frmMain
             ' Only empty fields were rejected above, so text with no valid characters still
             ' reaches this point.
             txtCab.Text = Normalizza(txtCab.Text, 5, "0123456789")
-            txtCc.Text = Normalizza(txtCc.Text, 12, "0123456789" & "ABCDEFGHIJKLMNOPQRSTUVWXYZ")
+            txtCc.Text = Normalizza(UCase(txtCc.Text), 12, "0123456789" & "ABCDEFGHIJKLMNOPQRSTUVWXYZ")
 
             ' calcolo dei 3 valori
             Cin = CalcolaCin(txtAbi.Text, txtCab.Text, txtCc.Text)

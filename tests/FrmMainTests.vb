@@ -56,11 +56,11 @@ Public Class FrmMainTests
 
     <Fact>
     Public Sub Calcola_NormalizzaICampiPrimaDelCalcolo()
-        ' solo cifre in ABI e CAB, cifre e maiuscole nel C/C; zeri a sinistra e le ultime 5, 5 e 12
+        ' solo cifre in ABI e CAB, cifre e lettere, rese maiuscole, nel C/C; zeri a sinistra e le ultime 5, 5 e 12
         Using frm = Apri("1a2-34567", "12", "ab12CD-3")
             frm.btnCalcola.PerformClick()
-            Assert.Equal(New String() {"34567", "00012", "000000012CD3"}, {frm.txtAbi.Text, frm.txtCab.Text, frm.txtCc.Text})
-            Assert.Equal(New String() {"ABI 34567", "CAB 00012", "C/C 000000012CD3"}, Risultato(frm).Take(3))
+            Assert.Equal(New String() {"34567", "00012", "00000AB12CD3"}, {frm.txtAbi.Text, frm.txtCab.Text, frm.txtCc.Text})
+            Assert.Equal(New String() {"ABI 34567", "CAB 00012", "C/C 00000AB12CD3"}, Risultato(frm).Take(3))
         End Using
     End Sub
 
