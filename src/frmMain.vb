@@ -137,7 +137,7 @@ Public Class frmMain
         Next i
 
         'calcola conto_controllo
-        conto_controllo = (98 - BigMod(numerico, 97)).ToString.PadLeft(2, CChar("0"))
+        conto_controllo = (98 - BigMod(numerico, 97)).ToString.PadLeft(2, "0"c)
 
         Return nazione & conto_controllo & bban
     End Function
