@@ -79,12 +79,12 @@ Public Class frmMain
         ' calcola il codice CIN partendo dal conto corrente normalizzato
         '
         Dim carattere As String
-        Dim tabella1(), tabella2() As String
+        Dim tabella1(), tabella2() As Integer
         Dim sommatoria1, posizione, i As Integer
         Dim seriale_conto As String
 
-        tabella1 = New String() {0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15, 16, 17, 18, 19, 20, 21, 22, 23, 24, 25}
-        tabella2 = New String() {1, 0, 5, 7, 9, 13, 15, 17, 19, 21, 2, 4, 18, 20, 11, 3, 6, 8, 12, 14, 16, 10, 22, 25, 24, 23}
+        tabella1 = New Integer() {0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15, 16, 17, 18, 19, 20, 21, 22, 23, 24, 25}
+        tabella2 = New Integer() {1, 0, 5, 7, 9, 13, 15, 17, 19, 21, 2, 4, 18, 20, 11, 3, 6, 8, 12, 14, 16, 10, 22, 25, 24, 23}
 
         seriale_conto = abi & cab & conto
 
